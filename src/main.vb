@@ -48,7 +48,7 @@ Public Class main
     Dim loadeditem As Boolean
     Sub loadlv()
 
-        Dim sd As Char = Environment.SystemDirectory.Substring(0, 1)
+        Dim sd As String = Environment.GetEnvironmentVariable("SystemDrive")
         Dim hivelistkey As RegistryKey = Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\hivelist")
 
         For Each ValueName In hivelistkey.GetValueNames
@@ -59,12 +59,12 @@ Public Class main
                 Continue For
             Else
                 ' "\Device\HarddiskVolume" is 22 characters. The volume number is then cut at the
-                ' next backslash and the system drive letter is put in its place, e.g.
-                ' "\Device\HarddiskVolume2\Windows\System32\config\SAM" becomes
-                ' "C:\Windows\System32\config\SAM" when the system directory is on C.
+                ' next backslash and the system drive (the SystemDrive variable) is put in its
+                ' place, e.g. "\Device\HarddiskVolume2\Windows\System32\config\SAM" becomes
+                ' "C:\Windows\System32\config\SAM" when SystemDrive is "C:".
                 hivepath = hivepath.Substring(22)
                 hivepath = hivepath.Substring(hivepath.IndexOf("\"))
-                hivepath = sd & ":" & hivepath
+                hivepath = sd & hivepath
                 Dim size As String
                 Dim lvi As ListViewItem = LV.Items.Add(ValueName)
                 lvi.SubItems.Add(hivepath)
@@ -409,4 +409,14 @@ Public Class main
         Butcustomsl.Text = genwd(12)
 
     End Sub
+    ' The words shared by the language file's sections, one a line from "[GENERAL WORD]" to the
+    ' end of the file.
+    Function loadgeneralword() As String()
+        Dim sr As StreamReader = File.OpenText(My.Application.Info.DirectoryPath & "\Language\" & language & ".txt")
+        Do Until sr.ReadLine.ToUpper = "[GENERAL WORD]"
+        Loop
+        Dim genwd() As String = sr.ReadToEnd.Replace(vbCr, "").Split(vbLf)
+        sr.Close()
+        Return genwd
+    End Function
 End Class
