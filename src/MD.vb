@@ -10,10 +10,10 @@ Module MD
 
     Private Declare Function SetProcessWorkingSetSize Lib "kernel32" (ByVal hProcess As IntPtr, ByVal dwMinimumWorkingSetSize As IntPtr, ByVal dwMaximumWorkingSetSize As IntPtr) As Integer
     Private Declare Function OpenProcessToken Lib "advapi32.dll" (ByVal ProcessHandle As IntPtr, ByVal DesiredAccess As Integer, ByRef TokenHandle As IntPtr) As Integer
-    Private Declare Function LookupPrivilegeValue Lib "advapi32.dll" Alias "LookupPrivilegeValueA" (ByVal lpSystemName As String, ByVal lpName As String, ByRef lpLuid As Long) As Integer
+    Private Declare Function LookupPrivilegeValue Lib "advapi32.dll" Alias "LookupPrivilegeValueA" (ByVal lpSystemName As IntPtr, ByVal lpName As String, ByRef lpLuid As Long) As Integer
     Private Declare Function AdjustTokenPrivileges Lib "advapi32.dll" (ByVal TokenHandle As IntPtr, ByVal DisableAllPrivileges As Integer, ByRef NewState As TOKEN_PRIVILEGES, ByVal BufferLength As Integer, ByVal PreviousState As IntPtr, ByVal ReturnLength As IntPtr) As Integer
     Private Declare Function RegOpenKeyEx Lib "advapi32.dll" Alias "RegOpenKeyExA" (ByVal hKey As Integer, ByVal lpSubKey As String, ByVal ulOptions As Integer, ByVal samDesired As Integer, ByRef phkResult As Integer) As Integer
-    Public Declare Function RegReplaceKey Lib "advapi32.dll" Alias "RegReplaceKeyA" (ByVal hKey As Integer, ByVal lpSubKey As String, ByVal lpNewFile As String, ByVal lpOldFile As String) As Integer
+    Public Declare Function RegReplaceKey Lib "advapi32.dll" Alias "RegReplaceKeyA" (ByVal hKey As Integer, ByVal lpSubKey As IntPtr, ByVal lpNewFile As String, ByVal lpOldFile As String) As Integer
 
     <Runtime.InteropServices.StructLayout(Runtime.InteropServices.LayoutKind.Sequential, Pack:=4)> _
     Structure TOKEN_PRIVILEGES
@@ -54,7 +54,7 @@ Module MD
             Dim tp As New TOKEN_PRIVILEGES
             tp.PrivilegeCount = 1
             tp.Attributes = 2 ' SE_PRIVILEGE_ENABLED
-            LookupPrivilegeValue(Nothing, privilege, tp.Luid)
+            LookupPrivilegeValue(IntPtr.Zero, privilege, tp.Luid)
             AdjustTokenPrivileges(token, 0, tp, 0, IntPtr.Zero, IntPtr.Zero)
         Next
     End Sub

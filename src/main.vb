@@ -127,8 +127,8 @@ Public Class main
         If temp <> rbdir Then
             ' Each index file and its same-named folder are moved only with the user's consent.
             ' The folder path changes either way.
-            If Directory.Exists(rbdir) AndAlso Directory.GetFiles(rbdir, "*.RTbak").Length > 0 AndAlso MessageBox.Show(str(7), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
-                For Each fi As String In Directory.GetFiles(rbdir, "*.RTbak")
+            If Directory.Exists(rbdir) AndAlso Directory.GetFiles(rbdir, "*.rtbak").Length > 0 AndAlso MessageBox.Show(str(7), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
+                For Each fi As String In Directory.GetFiles(rbdir, "*.rtbak")
                     Dim filename As String = Path.GetFileName(fi)
                     Dim noextname As String = Path.GetFileNameWithoutExtension(fi)
                     File.Move(fi, temp & "\" & filename)
@@ -168,7 +168,7 @@ Public Class main
         ' Index layout: creation time, description, compression flag, then one "key=hive
         ' path=relative file" line per saved hive. loadlvrestore and
         ' LVrestore_SelectedIndexChanged both depend on these first three lines.
-        Dim sw As StreamWriter = File.CreateText(rbdir & "\" & dirname & ".RTbak")
+        Dim sw As StreamWriter = File.CreateText(rbdir & "\" & dirname & ".rtbak")
         sw.WriteLine(t.ToString)
         sw.WriteLine(TBdesc.Text) 'description
         sw.WriteLine(CBcab.Checked) 'cab

@@ -11,7 +11,7 @@ mkdir -p "$1"
 m=$(cd "$1" && pwd)
 shift
 export MONO_REGISTRY_PATH=$m/registry HOME=$m/home SystemDrive=$m/drive MONO_IOMAP=all
-export LD_LIBRARY_PATH=$m/lib${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}
+export LD_LIBRARY_PATH=$m/lib${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH} PATH=$stubs:$PATH
 hivelist=$MONO_REGISTRY_PATH/LocalMachine/system/currentcontrolset/control/hivelist
 if [ ! -e "$hivelist/values.xml" ]; then
     mkdir -p "$hivelist" "$HOME" "$m/lib"
