@@ -110,7 +110,7 @@ Public Class JobTests
             Assert.Empty(f.LVrestore.Items)
             f.TBdir.Text = withbackup
             f.Butdirok.PerformClick()
-            Assert.Equal(withbackup, Registry.CurrentUser.OpenSubKey("Software\VELDEDEX\RegToy").GetValue("registrybackup"))
+            Assert.Equal(withbackup, StartTests.Setting.GetValue("registrybackup"))
             Assert.Single(f.LVrestore.Items)
         End Using
     End Sub
