@@ -125,9 +125,10 @@ Public Class main
     Private Sub Butdirok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butdirok.Click
         Dim temp As String = TBdir.Text
         If temp <> rbdir Then
-            ' Each index file and its same-named folder are moved only with the user's consent.
-            ' The folder path changes either way.
+            ' Each index file and its same-named folder are moved only with the user's consent, into
+            ' the new folder, made first if need be. The folder path changes either way.
             If Directory.Exists(rbdir) AndAlso Directory.GetFiles(rbdir, "*.rtbak").Length > 0 AndAlso MessageBox.Show(str(7), "", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
+                Directory.CreateDirectory(temp)
                 For Each fi As String In Directory.GetFiles(rbdir, "*.rtbak")
                     Dim filename As String = Path.GetFileName(fi)
                     Dim noextname As String = Path.GetFileNameWithoutExtension(fi)
@@ -153,12 +154,23 @@ Public Class main
         End If
     End Sub
 
+    ' startbackup, startrestore and startcustombackup run on threads of their own, so they read
+    ' and change the controls through these, on the thread that made the form; once the window is
+    ' closed, the job goes on by itself.
+    Sub onui(ByVal job As MethodInvoker)
+        If IsHandleCreated Then Invoke(job) Else job()
+    End Sub
+    Function onui(Of T)(ByVal job As Func(Of T)) As T
+        If IsHandleCreated Then Return Invoke(job)
+        Return job()
+    End Function
+
     Sub startbackup()
-        Me.TopMost = True
-        PB.Value = 0
+        onui(Sub() Me.TopMost = True)
+        onui(Sub() PB.Value = 0)
         ' PB.Maximum is 1000, so with 3 checked hives each step is 333 and the bar ends at 999.
         ' Butbackup_Click guarantees the count is above zero.
-        PB.Step = 1000 \ LV.CheckedItems.Count
+        onui(Sub() PB.Step = 1000 \ LV.CheckedItems.Count)
         If Directory.Exists(rbdir) = False Then Directory.CreateDirectory(rbdir)
         Dim t As Date = My.Computer.Clock.LocalTime
         ' Two-digit year, then month, day, hour and minute, each padded to two digits. A second
@@ -174,18 +186,18 @@ Public Class main
         sw.WriteLine(CBcab.Checked) 'cab
         Dim path1 As String = rbdir & "\" & dirname
         Dim count As Integer
-        For Each lvi As ListViewItem In LV.CheckedItems
+        For Each lvi As ListViewItem In onui(Function() LV.CheckedItems.Cast(Of ListViewItem).ToArray)
             count += 1
             ' The running number keeps names distinct when several hives share a file name, such
             ' as NTUSER.DAT.
             Dim path2 As String = path1 & "\" & count & "_" & Path.GetFileName(lvi.SubItems(1).Text)
-            SLb.Text = str(1).Replace("{0}", lvi.SubItems(1).Text)
+            onui(Sub() SLb.Text = str(1).Replace("{0}", lvi.SubItems(1).Text))
             ' Shell waits for reg to exit, so the File.Exists check below sees the finished file.
             ' A hive that was not saved gets no index line but still advances the bar.
             Shell("reg save " & getkeyname(lvi.Text) & " """ & path2 & """", AppWinStyle.Hide, True)
             If File.Exists(path2) Then
                 If CBcab.Checked Then
-                    SLb.Text = str(2).Replace("{0}", path2)
+                    onui(Sub() SLb.Text = str(2).Replace("{0}", path2))
                     ' The entry records the .cab name, and restore picks expand.exe by that
                     ' extension.
                     Shell("makecab.exe """ & path2 & """ """ & path2 & ".cab""", AppWinStyle.Hide, True)
@@ -195,16 +207,16 @@ Public Class main
                 Dim path2re As String = "\" & dirname & "\" & Path.GetFileName(path2)
                 sw.WriteLine(lvi.Text & "=" & lvi.SubItems(1).Text & "=" & path2re)
             End If
-            PB.PerformStep()
+            onui(AddressOf PB.PerformStep)
         Next lvi
         sw.Close()
         Dim dirsize As Integer
         For Each fi As FileInfo In My.Computer.FileSystem.GetDirectoryInfo(rbdir & "\" & dirname).GetFiles
             dirsize += fi.Length
         Next fi
-        SLb.Text = str(3).Replace("{0}", dirsize \ 1024)
-        loadlvrestore()
-        Me.TopMost = False
+        onui(Sub() SLb.Text = str(3).Replace("{0}", dirsize \ 1024))
+        onui(AddressOf loadlvrestore)
+        onui(Sub() Me.TopMost = False)
     End Sub
 
     Private Sub LVrestore_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LVrestore.SelectedIndexChanged
@@ -248,31 +260,35 @@ Public Class main
     End Sub
     Sub startrestore()
         SetPrivileges()
-        PBrestore.Value = 0
+        onui(Sub() PBrestore.Value = 0)
         ' Same 1000-unit scale as the backup bar; Butrestore_Click guarantees at least one checked
         ' file.
-        PBrestore.Step = 1000 \ LVfile.CheckedItems.Count
-        For Each lvi As ListViewItem In LVfile.CheckedItems
+        onui(Sub() PBrestore.Step = 1000 \ LVfile.CheckedItems.Count)
+        ' Done, unless Windows refuses a swap, e.g. when the .bak of an earlier restore is still
+        ' there; then its reason is shown.
+        Dim status As String = str(6)
+        For Each lvi As ListViewItem In onui(Function() LVfile.CheckedItems.Cast(Of ListViewItem).ToArray)
             ' The file is staged beside the live hive as .tmp, and the .bak name is passed along
             ' for the replaced copy.
             Dim orgname As String = lvi.SubItems(1).Text & ".bak"
             Dim tempname As String = lvi.SubItems(1).Text & ".tmp"
             Dim aimfile As String = lvi.SubItems(2).Text
             If aimfile.ToLower.EndsWith(".cab") Then
-                Slbrestore.Text = str(4).Replace("{0}", aimfile)
-                Me.Update()
+                onui(Sub() Slbrestore.Text = str(4).Replace("{0}", aimfile))
+                onui(AddressOf Update)
                 Shell("expand.exe """ & aimfile & """ """ & tempname & """", AppWinStyle.Hide, True)
             Else
-                Slbrestore.Text = str(5).Replace("{0}", aimfile)
-                Me.Update()
+                onui(Sub() Slbrestore.Text = str(5).Replace("{0}", aimfile))
+                onui(AddressOf Update)
                 ' Overwrite is on so a .tmp left by an earlier restore is replaced.
                 File.Copy(aimfile, tempname, True)
             End If
             Dim hive As Integer = OpenRegistryKey(lvi.Text)
-            RegReplaceKey(hive, Nothing, tempname, orgname)
-            PBrestore.PerformStep()
+            Dim result As Integer = RegReplaceKey(hive, Nothing, tempname, orgname)
+            If result <> 0 Then status = New ComponentModel.Win32Exception(result).Message
+            onui(AddressOf PBrestore.PerformStep)
         Next lvi
-        Slbrestore.Text = str(6)
+        onui(Sub() Slbrestore.Text = status)
     End Sub
 
     Private Sub Butdel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butdel.Click
@@ -333,28 +349,28 @@ Public Class main
                 Dim orgname As String = vrname & ".bak"
                 Dim tempname As String = vrname & ".tmp"
                 Dim aimfile As String = TB3.Text
-                File.Copy(aimfile, tempname)
+                File.Copy(aimfile, tempname, True)
                 Dim hive As Integer = OpenRegistryKey(LVcustom.SelectedItems(0).Text)
-                RegReplaceKey(hive, Nothing, tempname, orgname)
-                SLbcustom.Text = str(6)
+                Dim result As Integer = RegReplaceKey(hive, Nothing, tempname, orgname)
+                SLbcustom.Text = If(result = 0, str(6), New ComponentModel.Win32Exception(result).Message)
             End If
         End If
     End Sub
     Sub startcustombackup()
-        SLbcustom.Text = str(1).Replace("{0}", TB1.Text)
-        Me.Update()
+        onui(Sub() SLbcustom.Text = str(1).Replace("{0}", TB1.Text))
+        onui(AddressOf Update)
         ' reg save is run without /y, so an existing target is deleted first. If deletion fails,
         ' the exception text is shown and nothing is saved.
         If File.Exists(TB2.Text) Then
             Try
                 File.Delete(TB2.Text)
             Catch ex As Exception
-                SLbcustom.Text = (ex.ToString)
+                onui(Sub() SLbcustom.Text = (ex.ToString))
                 Exit Sub
             End Try
         End If
-        Shell("reg save " & getkeyname(LVcustom.SelectedItems(0).Text) & " """ & TB2.Text & """", AppWinStyle.Hide, True)
-        SLbcustom.Text = str(8)
+        Shell("reg save " & getkeyname(onui(Function() LVcustom.SelectedItems(0).Text)) & " """ & TB2.Text & """", AppWinStyle.Hide, True)
+        onui(Sub() SLbcustom.Text = str(8))
 
 
     End Sub

@@ -1,7 +1,8 @@
 /* Stand-in for the parts of Windows' kernel32.dll and advapi32.dll that the program declares.
    Built by stubs/machine.sh as libkernel32.so and libadvapi32.so. The working-set and privilege
    calls succeed; RegOpenKeyExA remembers the key's name behind the handle it gives, and
-   RegReplaceKeyA prints the swap that Windows would make at its next start. */
+   RegReplaceKeyA prints the swap that Windows would make at its next start, and refuses it, as
+   Windows does, when the file for the replaced copy already exists. */
 #include <stdint.h>
 #include <stdio.h>
 #include <string.h>
@@ -35,9 +36,12 @@ int RegOpenKeyExA(int32_t root, const char *subkey, int options, int access, int
 
 int RegReplaceKeyA(int32_t key, const char *subkey, const char *newfile, const char *oldfile)
 {
-    char path[4096];
+    char path[4096], old[4096];
     snprintf(path, sizeof path, "%s", newfile);
+    snprintf(old, sizeof old, "%s", oldfile);
     for (char *c = path; *c; c++) if (*c == '\\') *c = '/';
+    for (char *c = old; *c; c++) if (*c == '\\') *c = '/';
+    if (access(old, F_OK) == 0) return 183; /* ERROR_ALREADY_EXISTS */
     printf("RegReplaceKey %s %s %s\n", key > 0 && key <= nkeys ? keys[key - 1] : "?", newfile, oldfile);
     fflush(stdout);
     return access(path, F_OK) == 0 ? 0 : 2; /* ERROR_FILE_NOT_FOUND */

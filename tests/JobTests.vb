@@ -99,6 +99,75 @@ Public Class JobTests
         File.Delete(sam & ".tmp")
     End Sub
 
+    ' Answers the next message box with its default button, as Enter does.
+    Shared Sub AnswerNextMessageBox()
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) TypeOf o IsNot main AndAlso o.Visible).ToArray
+                                   t.Stop()
+                                   box.AcceptButton.PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact>
+    Public Sub RestoreShowsWhyWindowsRefusesTheSwapWhenAnEarlierBakIsThere()
+        File.WriteAllText(sam & ".bak", "before an earlier restore")
+        Dim refused As String = New ComponentModel.Win32Exception(183).Message
+        Try
+            Using f As main = StartIn("backups")
+                For Each row As ListViewItem In BackupAndChoose(f).Values
+                    row.Checked = row.Text = "\REGISTRY\MACHINE\SAM"
+                Next
+                f.startrestore()
+                Assert.Equal(refused, f.Slbrestore.Text)
+                f.TC.SelectedTab = f.TP3
+                f.RB2.Checked = True
+                f.LVcustom.Items.Cast(Of ListViewItem).Single(Function(r) r.Text = "\REGISTRY\MACHINE\SAM").Selected = True
+                f.TB3.Text = sam
+                f.Butcustom.PerformClick()
+                Assert.Equal(refused, f.SLbcustom.Text)
+            End Using
+        Finally
+            File.Delete(sam & ".bak")
+            File.Delete(sam & ".tmp")
+        End Try
+    End Sub
+
+    ' With the check that Windows makes under a debugger, a control touched from another thread
+    ' throws.
+    <Theory, InlineData("startbackup"), InlineData("startrestore"), InlineData("startcustombackup")>
+    Public Sub JobThreadsChangeTheFormOnlyOnItsOwnThread(ByVal job As String)
+        Using f As main = StartIn("backups")
+            For Each row As ListViewItem In BackupAndChoose(f).Values
+                row.Checked = row.Text = "\REGISTRY\MACHINE\SAM"
+            Next
+            f.TC.SelectedTab = f.TP3
+            f.LVcustom.Items(0).Selected = True
+            f.TB2.Text = Path.GetTempFileName
+            Dim failure As Exception = Nothing
+            Dim thr As New Threading.Thread(Sub()
+                                                Try
+                                                    CallByName(f, job, CallType.Method)
+                                                Catch ex As Exception
+                                                    failure = ex
+                                                End Try
+                                            End Sub)
+            Control.CheckForIllegalCrossThreadCalls = True
+            Try
+                thr.Start()
+                While thr.IsAlive
+                    Application.DoEvents()
+                End While
+            Finally
+                Control.CheckForIllegalCrossThreadCalls = False
+                File.Delete(sam & ".tmp")
+            End Try
+            Assert.Null(failure)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ApplyingAFolderStoresTheSettingAndReloadsTheList()
         Using f As main = StartIn("old")
@@ -111,6 +180,14 @@ Public Class JobTests
             f.TBdir.Text = withbackup
             f.Butdirok.PerformClick()
             Assert.Equal(withbackup, StartTests.Setting.GetValue("registrybackup"))
+            Assert.Single(f.LVrestore.Items)
+            ' Moving the backups into a folder that does not exist yet.
+            Dim folder As String = f.LVrestore.Items(0).Text
+            f.TBdir.Text = withbackup & "\new"
+            AnswerNextMessageBox()
+            f.Butdirok.PerformClick()
+            Assert.True(File.Exists(withbackup & "\new\" & folder & ".rtbak"))
+            Assert.True(Directory.Exists(withbackup & "\new\" & folder))
             Assert.Single(f.LVrestore.Items)
         End Using
     End Sub
@@ -132,7 +209,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub CustomRestoreStagesTheChosenFile()
-        File.Delete(sam & ".tmp")
+        File.WriteAllText(sam & ".tmp", "left by an earlier restore")
         Dim source As String = Path.GetTempFileName
         File.WriteAllText(source, "chosen hive")
         Using f As main = StartIn("custom")
