@@ -34,15 +34,19 @@ int RegOpenKeyExA(int32_t root, const char *subkey, int options, int access, int
     return 0;
 }
 
+/* Whether the Windows path names a file here, with its backslashes read as slashes. */
+static int exists(const char *file)
+{
+    char path[4096];
+    snprintf(path, sizeof path, "%s", file);
+    for (char *c = path; *c; c++) if (*c == '\\') *c = '/';
+    return access(path, F_OK) == 0;
+}
+
 int RegReplaceKeyA(int32_t key, const char *subkey, const char *newfile, const char *oldfile)
 {
-    char path[4096], old[4096];
-    snprintf(path, sizeof path, "%s", newfile);
-    snprintf(old, sizeof old, "%s", oldfile);
-    for (char *c = path; *c; c++) if (*c == '\\') *c = '/';
-    for (char *c = old; *c; c++) if (*c == '\\') *c = '/';
-    if (access(old, F_OK) == 0) return 183; /* ERROR_ALREADY_EXISTS */
+    if (exists(oldfile)) return 183; /* ERROR_ALREADY_EXISTS */
     printf("RegReplaceKey %s %s %s\n", key > 0 && key <= nkeys ? keys[key - 1] : "?", newfile, oldfile);
     fflush(stdout);
-    return access(path, F_OK) == 0 ? 0 : 2; /* ERROR_FILE_NOT_FOUND */
+    return exists(newfile) ? 0 : 2; /* ERROR_FILE_NOT_FOUND */
 }

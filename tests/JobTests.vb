@@ -8,13 +8,15 @@ Public Class JobTests
         Return StartTests.Start()
     End Function
 
-    ' Backs up, selects the backup and returns its files' rows by name.
-    Shared Function BackupAndChoose(ByVal f As main) As Dictionary(Of String, ListViewItem)
+    ' Backs up, selects the backup and checks only SAM's file in it.
+    Shared Sub BackupAndChoose(ByVal f As main)
         f.startbackup()
         f.TC.SelectedTab = f.TP2
         f.LVrestore.Items(0).Selected = True
-        Return f.LVfile.Items.Cast(Of ListViewItem).ToDictionary(Function(r) r.Text)
-    End Function
+        For Each row As ListViewItem In f.LVfile.Items
+            row.Checked = row.Text = "\REGISTRY\MACHINE\SAM"
+        Next
+    End Sub
 
     <Theory, InlineData(True), InlineData(False)>
     Public Sub BackupSavesTheCheckedHivesIntoADatedFolderWithAnIndex(ByVal cab As Boolean)
@@ -88,9 +90,7 @@ Public Class JobTests
         File.Delete(sam & ".tmp")
         Using f As main = StartIn("backups")
             f.CBcab.Checked = cab
-            For Each row As ListViewItem In BackupAndChoose(f).Values
-                row.Checked = row.Text = "\REGISTRY\MACHINE\SAM"
-            Next
+            BackupAndChoose(f)
             f.startrestore()
             Assert.Equal(File.ReadAllBytes(sam), File.ReadAllBytes(sam & ".tmp"))
             Assert.Equal("Xong rồi , bạn cần khởi động lại", f.Slbrestore.Text)
@@ -117,9 +117,7 @@ Public Class JobTests
         Dim refused As String = New ComponentModel.Win32Exception(183).Message
         Try
             Using f As main = StartIn("backups")
-                For Each row As ListViewItem In BackupAndChoose(f).Values
-                    row.Checked = row.Text = "\REGISTRY\MACHINE\SAM"
-                Next
+                BackupAndChoose(f)
                 f.startrestore()
                 Assert.Equal(refused, f.Slbrestore.Text)
                 f.TC.SelectedTab = f.TP3
@@ -140,9 +138,7 @@ Public Class JobTests
     <Theory, InlineData("startbackup"), InlineData("startrestore"), InlineData("startcustombackup")>
     Public Sub JobThreadsChangeTheFormOnlyOnItsOwnThread(ByVal job As String)
         Using f As main = StartIn("backups")
-            For Each row As ListViewItem In BackupAndChoose(f).Values
-                row.Checked = row.Text = "\REGISTRY\MACHINE\SAM"
-            Next
+            BackupAndChoose(f)
             f.TC.SelectedTab = f.TP3
             f.LVcustom.Items(0).Selected = True
             f.TB2.Text = Path.GetTempFileName
