@@ -170,7 +170,7 @@ Public Class main
         onui(Sub() PB.Value = 0)
         ' PB.Maximum is 1000, so with 3 checked hives each step is 333 and the bar ends at 999.
         ' Butbackup_Click guarantees the count is above zero.
-        onui(Sub() PB.Step = 1000 \ LV.CheckedItems.Count)
+        onui(Sub() PB.Step = PB.Maximum \ LV.CheckedItems.Count)
         If Directory.Exists(rbdir) = False Then Directory.CreateDirectory(rbdir)
         Dim t As Date = My.Computer.Clock.LocalTime
         ' Two-digit year, then month, day, hour and minute, each padded to two digits. A second
@@ -263,7 +263,7 @@ Public Class main
         onui(Sub() PBrestore.Value = 0)
         ' Same 1000-unit scale as the backup bar; Butrestore_Click guarantees at least one checked
         ' file.
-        onui(Sub() PBrestore.Step = 1000 \ LVfile.CheckedItems.Count)
+        onui(Sub() PBrestore.Step = PBrestore.Maximum \ LVfile.CheckedItems.Count)
         ' Done, unless Windows refuses a swap, e.g. when the .bak of an earlier restore is still
         ' there; then its reason is shown.
         Dim status As String = str(6)
