@@ -365,7 +365,7 @@ Public Class main
             Try
                 File.Delete(TB2.Text)
             Catch ex As Exception
-                onui(Sub() SLbcustom.Text = (ex.ToString))
+                onui(Sub() SLbcustom.Text = ex.ToString)
                 Exit Sub
             End Try
         End If
@@ -417,7 +417,6 @@ Public Class main
         Butdel.Text = genwd(6)
         LVfile.Columns(0).Text = genwd(0)
         LVfile.Columns(1).Text = genwd(18)
-        LVcustom.Columns(0).Text = genwd(0)
         LVcustom.Columns(0).Text = genwd(0)
         LVcustom.Columns(1).Text = genwd(18)
         LVcustom.Columns(2).Text = LV.Columns(2).Text
