@@ -3,7 +3,7 @@
 Module MD
     Public currentdir As String
     Public Const xd As String = vbCrLf
-    Const settingkey As String = "HKEY_CURRENT_USER\Software\VELDEDEX\RegToy"
+    Public Const settingkey As String = "HKEY_CURRENT_USER\Software\VELDEDEX\RegToy"
     Const HKEY_LOCAL_MACHINE As Integer = &H80000002
     Const HKEY_USERS As Integer = &H80000003
     Const KEY_ALL_ACCESS As Integer = &HF003F

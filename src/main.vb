@@ -16,7 +16,7 @@ Public Class main
         Me.Icon = My.Resources.backupregistry
         currentdir = My.Application.Info.DirectoryPath
         ' "RTnothing" marks a missing setting; only then is rbdir set here.
-        If getvalue("HKEY_CURRENT_USER\Software\VELDEDEX\RegToy", "registrybackup", "RTnothing") = "RTnothing" Then rbdir = currentdir & "\RegistryBackup"
+        If getvalue(settingkey, "registrybackup", "RTnothing") = "RTnothing" Then rbdir = currentdir & "\RegistryBackup"
         TBdir.Text = rbdir
         ' Keeps LV_ItemCheck from switching to RBtype2 while rows are checked during loading.
         loadeditem = False
